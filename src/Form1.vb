@@ -407,10 +407,10 @@ Public Class Form1
                     ' Four copies shifted left, right, up and down by hansaknk widen every color3
                     ' glyph into a band around it; the color1 text drawn last sits in the middle
                     ' of that band.
-                    g2.DrawImage(bmp_2, -1 * hansaknk, 0, bmp3.Width, bmp3.Height)
-                    g2.DrawImage(bmp_2, hansaknk, 0, bmp3.Width, bmp3.Height)
-                    g2.DrawImage(bmp_2, 0, -1 * hansaknk, bmp3.Width, bmp3.Height)
-                    g2.DrawImage(bmp_2, 0, hansaknk, bmp3.Width, bmp3.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), -1 * hansaknk, 0, bmp3.Width, bmp3.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), hansaknk, 0, bmp3.Width, bmp3.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), 0, -1 * hansaknk, bmp3.Width, bmp3.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), 0, hansaknk, bmp3.Width, bmp3.Height)
                     g2.DrawImage(bmp3, 0, 0, bmp3.Width, bmp3.Height)
                     g2.Dispose()
                     PictureBox1.Width = PictureBox1.Width + hansaknk
@@ -429,7 +429,7 @@ Public Class Form1
                     bmp_1.MakeTransparent(System.Drawing.Color.WhiteSmoke)
                     Dim bmp_2 As New Bitmap(PictureBox2.Image)
                     Dim g2 As Graphics = Graphics.FromImage(bmp_2)
-                    g2.DrawImage(bmp_2, hansaknk, hansaknk, bmp_1.Width, bmp_1.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), hansaknk, hansaknk, bmp_1.Width, bmp_1.Height)
                     g2.DrawImage(bmp_1, 0, 0, bmp_1.Width, bmp_1.Height)
 
                     g2.Dispose()
@@ -581,10 +581,10 @@ Public Class Form1
                     Dim bmp_2 As New Bitmap(PictureBox2.Image)
                     bmp_2.MakeTransparent(color2)
                     Dim g2 As Graphics = Graphics.FromImage(bmp_2)
-                    g2.DrawImage(bmp_2, -1 * hansaknk, 0, bmp_1.Width, bmp_1.Height)
-                    g2.DrawImage(bmp_2, hansaknk, 0, bmp_1.Width, bmp_1.Height)
-                    g2.DrawImage(bmp_2, 0, -1 * hansaknk, bmp_1.Width, bmp_1.Height)
-                    g2.DrawImage(bmp_2, 0, hansaknk, bmp_1.Width, bmp_1.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), -1 * hansaknk, 0, bmp_1.Width, bmp_1.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), hansaknk, 0, bmp_1.Width, bmp_1.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), 0, -1 * hansaknk, bmp_1.Width, bmp_1.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), 0, hansaknk, bmp_1.Width, bmp_1.Height)
                     g2.DrawImage(bmp_1, 0, 0, bmp_1.Width, bmp_1.Height)
                     g2.Dispose()
                     PictureBox2.Image = bmp_2
@@ -598,7 +598,7 @@ Public Class Form1
                     bmp_1.MakeTransparent(System.Drawing.Color.WhiteSmoke)
                     Dim bmp_2 As New Bitmap(PictureBox2.Image)
                     Dim g2 As Graphics = Graphics.FromImage(bmp_2)
-                    g2.DrawImage(bmp_2, hansaknk, hansaknk, bmp_1.Width, bmp_1.Height)
+                    g2.DrawImage(New Bitmap(bmp_2), hansaknk, hansaknk, bmp_1.Width, bmp_1.Height)
                     g2.DrawImage(bmp_1, 0, 0, bmp_1.Width, bmp_1.Height)
                     g2.Dispose()
                     PictureBox1.Image = bmp_2
