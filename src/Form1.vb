@@ -1130,7 +1130,6 @@ Public Class Form1
             End If
             Dim bmp2 As New Bitmap(PictureBox1.Image)
             SetImage(bmp2)
-            bmp2.Dispose()
             Beep()
             setumei.Text = "クリップボードに画像をコピーしました。"
             setumei.Left = (Me.Width - setumei.Width) / 2
@@ -1570,10 +1569,9 @@ Public Class Form1
                 Exit Sub
             ElseIf Gzcopy.Enabled = True AndAlso e.KeyCode = Keys.C AndAlso e.Control = True Then
                 ' The picture is copied to a new bitmap first, and only that copy goes to the
-                ' clipboard before it is disposed.
+                ' clipboard.
                 bmp = New Bitmap(PictureBox1.Image)
                 SetImage(bmp)
-                bmp.Dispose()
                 Beep()
                 setumei.ForeColor = Color.Black
                 setumei.Text = "文字画像をクリップボードにコピーしました。"
