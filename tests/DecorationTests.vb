@@ -28,8 +28,13 @@ Public Class DecorationTests
     End Sub
 
     Private Shared Sub CheckDecoration(f As Mojimake.Form1, plain As Bitmap, pic As Bitmap, text As Point, band As Point, name As String)
-        Dim glyph = Function(x As Integer, y As Integer) x >= 0 AndAlso y >= 0 AndAlso x < plain.Width AndAlso y < plain.Height AndAlso
-                                                        plain.GetPixel(x, y).ToArgb() = f.color1.ToArgb()
+        Dim isGlyph(plain.Width - 1, plain.Height - 1) As Boolean
+        For y = 0 To plain.Height - 1
+            For x = 0 To plain.Width - 1
+                isGlyph(x, y) = plain.GetPixel(x, y).ToArgb() = f.color1.ToArgb()
+            Next
+        Next
+        Dim glyph = Function(x As Integer, y As Integer) x >= 0 AndAlso y >= 0 AndAlso x < plain.Width AndAlso y < plain.Height AndAlso isGlyph(x, y)
         Dim inside = Function(x As Integer, y As Integer) x >= 0 AndAlso y >= 0 AndAlso x < pic.Width AndAlso y < pic.Height
         Dim glyphs = 0, bands = 0, far = 0
         For y = 0 To plain.Height - 1
@@ -46,17 +51,23 @@ Public Class DecorationTests
                 End If
             Next
         Next
-        ' Background: no glyph within 9 pixels of the place, before the text layer's offset.
-        For y = 0 To pic.Height - 1
-            For x = 0 To pic.Width - 1
-                Dim near = False
-                For dy = -9 To 9
-                    For dx = -9 To 9
-                        If glyph(x - text.X + dx, y - text.Y + dy) Then near = True
-                    Next
+        ' Background: no glyph within 9 pixels of the place, before the text layer's offset. The
+        ' glyph mask is widened along the rows, then along the columns.
+        Dim row(plain.Width - 1, plain.Height - 1), near(plain.Width - 1, plain.Height - 1) As Boolean
+        For y = 0 To plain.Height - 1
+            For x = 0 To plain.Width - 1
+                For d = Math.Max(0, x - 9) To Math.Min(plain.Width - 1, x + 9)
+                    row(x, y) = row(x, y) OrElse isGlyph(d, y)
                 Next
-                If Not near Then
-                    Assert.True(pic.GetPixel(x, y).ToArgb() = f.color2.ToArgb(), $"{name}: background at {x},{y}")
+            Next
+        Next
+        For y = 0 To plain.Height - 1
+            For x = 0 To plain.Width - 1
+                For d = Math.Max(0, y - 9) To Math.Min(plain.Height - 1, y + 9)
+                    near(x, y) = near(x, y) OrElse row(x, d)
+                Next
+                If Not near(x, y) AndAlso inside(x + text.X, y + text.Y) Then
+                    Assert.True(pic.GetPixel(x + text.X, y + text.Y).ToArgb() = f.color2.ToArgb(), $"{name}: background at {x},{y}")
                     far += 1
                 End If
             Next
