@@ -6,9 +6,7 @@ Public Class CopyTests
     ''' </summary>
     <Fact>
     Public Sub Copy_PutsPictureOnClipboardAndPasteStillWorks()
-        Using f = Start()
-            f.Mojiinp.Text = "コピー"
-            Click(f.Okbtn)
+        Using f = Make("コピー")
             Dim copies As New List(Of (Action, String)) From {
                 (Sub() f.Gzcopy.PerformClick(), "クリップボードに画像をコピーしました。"),
                 (Sub() Raise(f.ButtonEx1, "OnKeyDown", New KeyEventArgs(Keys.C Or Keys.Control)), "文字画像をクリップボードにコピーしました。")}
