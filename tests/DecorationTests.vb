@@ -14,12 +14,12 @@ Public Class DecorationTests
             f.Futosacng.Value = 4
             For Each direction In {f.Ykgbtn, f.Tgkbtn}
                 Click(direction)
-                Raise(f.Mjk0, "OnMouseDown", Mouse())
+                Click(f.Mjk0)
                 Dim plain As New Bitmap(f.PictureBox1.Image)
                 For Each item In {(f.Mjk1, New Point(0, 0), New Point(4, 0)),
                                   (f.Mjk2, New Point(0, 0), New Point(4, 4)),
                                   (f.Mjk3, New Point(4, 4), New Point(-4, -4))}
-                    Raise(item.Item1, "OnMouseDown", Mouse())
+                    Click(item.Item1)
                     Dim pic As New Bitmap(f.PictureBox1.Image)
                     CheckDecoration(f, plain, pic, item.Item2, item.Item3, direction.Text & item.Item1.Text)
                 Next

@@ -77,7 +77,7 @@ Public Class RenderTests
             f.Fontszinp.Value = 48
             Raise(f.Fontszinp, "OnKeyDown", New KeyEventArgs(Keys.Up))
             Assert.True(f.Okbtn.Visible)
-            Raise(f, "OnMouseDown", Mouse(300, 400))
+            Click(f, 300, 400)
             Assert.Equal(CInt(2 * 48 * 160 / 100), f.PictureBox1.Image.Height)
             Assert.False(f.Okbtn.Visible)
         End Using
