@@ -85,8 +85,7 @@ Public Class Form1
             Else
                 Call Tategaki()
             End If
-            ' The sound file path is built from the current working directory.
-            player = New System.Media.SoundPlayer(CurDir() & "\prin.wav")
+            player = New System.Media.SoundPlayer(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prin.wav"))
             player.Play()
             ButtonEx1.Focus()
         End If
@@ -135,7 +134,7 @@ Public Class Form1
         Gzcopy.Enabled = False
         Gzsave.Enabled = False
 
-        player = New System.Media.SoundPlayer(CurDir() & "\shu.wav")
+        player = New System.Media.SoundPlayer(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "shu.wav"))
         player.Play()
         Mojiinp.Focus()
     End Sub
@@ -758,13 +757,14 @@ Public Class Form1
 
     ''' <summary>
     ''' The KeyPress handler lets only digits through and MaxLength is 3, so the parsed value is at
-    ''' most 999. It is clamped to 0 to 255, and the box text is corrected to match.
+    ''' most 999; pasted text that is not a number counts as 0. It is clamped to 0 to 255, and the
+    ''' box text is corrected to match.
     ''' </summary>
     Private Sub Textr_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textr.KeyUp
         If Textr.Text = "" Then
             rt(diro) = 0
         Else
-            rt(diro) = Int32.Parse(Textr.Text)
+            Int32.TryParse(Textr.Text, rt(diro))
             ' Inputs such as "000" are rewritten as "0".
             If rt(diro) <= 0 Then
                 rt(diro) = 0
@@ -795,7 +795,7 @@ Public Class Form1
         If Textg.Text = "" Then
             gt(diro) = 0
         Else
-            gt(diro) = Int32.Parse(Textg.Text)
+            Int32.TryParse(Textg.Text, gt(diro))
             If gt(diro) <= 0 Then
                 gt(diro) = 0
                 Textg.Text = "0"
@@ -812,7 +812,7 @@ Public Class Form1
         If Textb.Text = "" Then
             bt(diro) = 0
         Else
-            bt(diro) = Int32.Parse(Textb.Text)
+            Int32.TryParse(Textb.Text, bt(diro))
             If bt(diro) <= 0 Then
                 bt(diro) = 0
                 Textb.Text = "0"
@@ -1128,6 +1128,7 @@ Public Class Form1
                     Call Tategaki()
                 End If
             End If
+            If PictureBox1.Image Is Nothing Then Exit Sub
             Dim bmp2 As New Bitmap(PictureBox1.Image)
             SetImage(bmp2)
             Beep()
@@ -1567,7 +1568,7 @@ Public Class Form1
                     MessageBox.Show("貼り付ける文字はありません", "クリップボード", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 Exit Sub
-            ElseIf Gzcopy.Enabled = True AndAlso e.KeyCode = Keys.C AndAlso e.Control = True Then
+            ElseIf Gzcopy.Enabled = True AndAlso PictureBox1.Image IsNot Nothing AndAlso e.KeyCode = Keys.C AndAlso e.Control = True Then
                 ' The picture is copied to a new bitmap first, and only that copy goes to the
                 ' clipboard.
                 bmp = New Bitmap(PictureBox1.Image)
@@ -1696,11 +1697,11 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Re-enables the timer only for states below 3; after loading tm stays 4, so the font list is
-    ''' never rebuilt.
+    ''' Re-enables the timer for states below 3, and while the font list is still empty; after
+    ''' loading tm stays 4 and the list is filled, so it is never rebuilt.
     ''' </summary>
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        If tm < 3 Then Timer1.Enabled = True
+        If tm < 3 OrElse ComboBox1.Items.Count = 0 Then Timer1.Enabled = True
     End Sub
 
     Private Sub Form1_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
@@ -1758,20 +1759,22 @@ Public Class Form1
     End Sub
 
     Private Sub Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Help.Click
-        System.Diagnostics.Process.Start(CurDir() & "\manualm.html")
+        System.Diagnostics.Process.Start(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "manualm.html"))
     End Sub
 
     ''' <summary>
-    ''' Any change to the width re-renders at once, even when the input is empty.
+    ''' Any change to the width re-renders at once when there is text.
     ''' </summary>
     Private Sub Futosacng_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Futosacng.MouseDown
         For Each irocon1 In Me.Controls
             If irocon1.Tag = "irokn" Then irocon1.visible = False
         Next
-        If hoko = 0 Then
-            Call Yokogaki()
-        Else
-            Call Tategaki()
+        If Mojiinp.Text <> "" Then
+            If hoko = 0 Then
+                Call Yokogaki()
+            Else
+                Call Tategaki()
+            End If
         End If
         ButtonEx1.Focus()
     End Sub

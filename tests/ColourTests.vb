@@ -30,8 +30,8 @@ Public Class ColourTests
     End Sub
 
     ''' <summary>
-    ''' The RGB boxes take digits only and keep each value within 0 to 255; Makecolor shows the colour
-    ''' and a click on it makes the picture's background that colour.
+    ''' The RGB boxes take digits only, turn pasted letters into 0 and keep each value within 0 to
+    ''' 255; Makecolor shows the colour and a click on it makes the picture's background that colour.
     ''' </summary>
     <Fact>
     Public Sub RgbBoxes_MakeBackgroundColourWithinRange()
@@ -53,6 +53,10 @@ Public Class ColourTests
             f.Textg.Text = ""
             Raise(f.Textg, "OnKeyUp", New KeyEventArgs(Keys.Back))
             Assert.Equal(Color.FromArgb(12, 0, 0), f.Makecolor.BackColor)
+
+            f.Textr.Text = "ab"
+            Raise(f.Textr, "OnKeyUp", New KeyEventArgs(Keys.V Or Keys.Control))
+            Assert.Equal("0", f.Textr.Text)
         End Using
     End Sub
 

@@ -23,4 +23,20 @@ Public Class CopyTests
             Next
         End Using
     End Sub
+
+    ''' <summary>
+    ''' When the text no longer fits, コピー warns and copies nothing, and Ctrl+C then copies nothing
+    ''' either.
+    ''' </summary>
+    <Fact>
+    Public Sub Copy_OfTextTooLargeWarnsAndCopiesNothing()
+        Using f = Make("ABCDEFGHIJKLMN")
+            f.Fontszinp.Value = 500
+            Raise(f.Fontszinp, "OnKeyDown", New KeyEventArgs(Keys.Up))
+            Clipboard.SetText("前")
+            Assert.Equal("文字数オーバー", Answer(Sub() f.Gzcopy.PerformClick()))
+            Raise(f.ButtonEx1, "OnKeyDown", New KeyEventArgs(Keys.C Or Keys.Control))
+            Assert.False(Clipboard.ContainsImage())
+        End Using
+    End Sub
 End Class

@@ -74,4 +74,17 @@ Public Class DecorationTests
         Next
         Assert.True(glyphs > 100 AndAlso bands > 20 AndAlso far > 100, $"{name}: {glyphs} {bands} {far}")
     End Sub
+
+    ''' <summary>Pressing the width box after the text is cleared keeps the blank picture.</summary>
+    <Fact>
+    Public Sub Width_WithNoTextKeepsBlankPicture()
+        Using f = Make("輪")
+            Click(f.Mjk1)
+            Assert.True(f.Futosacng.Visible)
+            f.Mojiinp.Text = ""
+            Raise(f.Mojiinp, "OnKeyUp", New KeyEventArgs(Keys.Back))
+            Click(f.Futosacng)
+            Assert.Equal(New Size(36, 36), f.PictureBox1.Size)
+        End Using
+    End Sub
 End Class

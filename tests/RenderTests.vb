@@ -99,4 +99,21 @@ Public Class RenderTests
             Next
         End Using
     End Sub
+
+    ''' <summary>作成 and 消 find their sounds beside the program from any working directory.</summary>
+    <Fact>
+    Public Sub CreateAndClear_FindSoundsFromAnotherWorkingDirectory()
+        Dim here = Environment.CurrentDirectory
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
+        Try
+            Dim player = GetType(Mojimake.Form1).GetField("player", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Using f = Make(TwoLines)
+                CType(player.GetValue(f), Media.SoundPlayer).Load()
+                Click(f.Clrbtn)
+                CType(player.GetValue(f), Media.SoundPlayer).Load()
+            End Using
+        Finally
+            Environment.CurrentDirectory = here
+        End Try
+    End Sub
 End Class

@@ -14,4 +14,22 @@ Public Class StartTests
             Assert.True(f.Mjpast.Visible)
         End Using
     End Sub
+
+    ''' <summary>The font list still loads when the window loses and regains the focus while loading.</summary>
+    <Fact>
+    Public Sub Start_LoadsFontsAfterFocusLeavesDuringLoading()
+        Using f As New Mojimake.Form1()
+            f.Show()
+            Raise(f.Timer1, "OnTick", EventArgs.Empty)
+            Raise(f, "OnDeactivate", EventArgs.Empty)
+            Raise(f, "OnActivated", EventArgs.Empty)
+            Dim waited = Stopwatch.StartNew()
+            Do While f.ComboBox1.Items.Count = 0 AndAlso waited.ElapsedMilliseconds < 3000
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.NotEmpty(f.ComboBox1.Items)
+            Assert.True(f.Label1.Visible)
+        End Using
+    End Sub
 End Class
