@@ -666,6 +666,8 @@ Public Class Form1
         imgAtr.SetRemapTable(cMap)
         g.DrawImage(bmp2, New Rectangle(0, 0, bmp2.Width, bmp2.Height), 0, 0, bmp2.Width, bmp2.Height, GraphicsUnit.Pixel, imgAtr)
         g.Dispose()
+        bmp2.Dispose()
+        imgAtr.Dispose()
         PictureBox2.Image = bmp
 
     End Sub
@@ -750,15 +752,15 @@ Public Class Form1
     End Sub
     Private Sub Textr_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Textr.KeyPress
         '入力を数字に限為
-        If e.KeyChar < "0"c OrElse "9"c < e.KeyChar Then
+        If (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     ''' <summary>
-    ''' The KeyPress handler lets only digits through and MaxLength is 3, so the parsed value is at
-    ''' most 999; pasted text that is not a number counts as 0. It is clamped to 0 to 255, and the
-    ''' box text is corrected to match.
+    ''' The KeyPress handler lets only digits and Backspace through and MaxLength is 3, so the parsed
+    ''' value is at most 999; pasted text that is not a number counts as 0. It is clamped to 0 to
+    ''' 255, and the box text is corrected to match.
     ''' </summary>
     Private Sub Textr_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textr.KeyUp
         If Textr.Text = "" Then
@@ -779,14 +781,14 @@ Public Class Form1
     End Sub
     Private Sub Textg_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Textg.KeyPress
         '入力を数字に限為
-        If e.KeyChar < "0"c OrElse "9"c < e.KeyChar Then
+        If (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub Textb_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Textb.KeyPress
         '入力を数字に限為
-        If e.KeyChar < "0"c OrElse "9"c < e.KeyChar Then
+        If (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
@@ -1500,6 +1502,7 @@ Public Class Form1
         Mjk3.Checked = True
         Label4.Visible = True
         Rincolor.Visible = True
+        Futosacng.Visible = True
         If Mojiinp.Text <> "" Then
             If hoko = 0 Then
                 Call Yokogaki()
@@ -1671,6 +1674,7 @@ Public Class Form1
                         'フォントの基本レコードによって蓄えられた幅を持つ FontFamily から Font オブジェクトを作成
                         fnt = New System.Drawing.Font(fa, 8.0F)
                         ComboBox1.Items.Add(fnt.Name)
+                        fnt.Dispose()
 
 
                     End If
