@@ -306,9 +306,7 @@ Public Class Form1
         Dim g As Graphics = Graphics.FromImage(bmp)
         Dim mjstr As String = Mojiinp.Text
 
-        ' This local brush hides the color1 field for the rest of the method. The field (the
-        ' chosen text colour) is applied later by Gzsyutoku, not here.
-        Dim color1 As SolidBrush
+        Dim brush1 As SolidBrush
 
         Dim font1 As Font
         Dim font2 As Font
@@ -317,9 +315,9 @@ Public Class Form1
         Dim rctF As RectangleF
 
         rctF = New RectangleF(0, 0, PictureBox2.Width, PictureBox2.Height)
-        color1 = New SolidBrush(Color.FromArgb(255, Color.White))
+        brush1 = New SolidBrush(Color.FromArgb(255, Color.White))
 
-        g.FillRectangle(color1, rctF)
+        g.FillRectangle(brush1, rctF)
 
         font1 = New Font(fontnm, Fontszinp.Value, FontStyle.Regular)
         font2 = New Font(fontnm, Fontszinp.Value, FontStyle.Bold)
@@ -327,15 +325,15 @@ Public Class Form1
         font4 = New Font(fontnm, Fontszinp.Value, FontStyle.Bold Or FontStyle.Italic)
         ' Text is always drawn black on white. The user's colours are applied afterwards by the
         ' remap chain, which matches on exactly Black and White.
-        color1 = New SolidBrush(Color.FromArgb(255, Color.Black))
+        brush1 = New SolidBrush(Color.FromArgb(255, Color.Black))
 
 
         ' bld and itc are each 0 or 1, so exactly one of these four draws runs. All four fonts are
         ' still created and then disposed.
-        If bld = 0 And itc = 0 Then g.DrawString(mjstr, font1, color1, rctF)
-        If bld = 1 And itc = 0 Then g.DrawString(mjstr, font2, color1, rctF)
-        If bld = 0 And itc = 1 Then g.DrawString(mjstr, font3, color1, rctF)
-        If bld = 1 And itc = 1 Then g.DrawString(mjstr, font4, color1, rctF)
+        If bld = 0 And itc = 0 Then g.DrawString(mjstr, font1, brush1, rctF)
+        If bld = 1 And itc = 0 Then g.DrawString(mjstr, font2, brush1, rctF)
+        If bld = 0 And itc = 1 Then g.DrawString(mjstr, font3, brush1, rctF)
+        If bld = 1 And itc = 1 Then g.DrawString(mjstr, font4, brush1, rctF)
 
         font1.Dispose()
         font2.Dispose()
@@ -497,7 +495,7 @@ Public Class Form1
         Dim g As Graphics = Graphics.FromImage(bmp)
         Dim mjstr As String = Mojiinp.Text
 
-        Dim color1 As SolidBrush
+        Dim brush1 As SolidBrush
 
         Dim font1 As Font
         Dim font2 As Font
@@ -511,18 +509,18 @@ Public Class Form1
         font3 = New Font(fontnm, Fontszinp.Value, FontStyle.Italic)
         font4 = New Font(fontnm, Fontszinp.Value, FontStyle.Bold Or FontStyle.Italic)
         rctF = New RectangleF(0, 0, PictureBox2.Width, PictureBox2.Height)
-        color1 = New SolidBrush(Color.FromArgb(255, Color.White))
+        brush1 = New SolidBrush(Color.FromArgb(255, Color.White))
 
-        g.FillRectangle(color1, rctF)
+        g.FillRectangle(brush1, rctF)
         ' Vertical flow with right-to-left direction puts the first line in the rightmost column.
         sf.FormatFlags = StringFormatFlags.DirectionRightToLeft Or StringFormatFlags.DirectionVertical
-        color1 = New SolidBrush(Color.FromArgb(255, Color.Black))
+        brush1 = New SolidBrush(Color.FromArgb(255, Color.Black))
 
 
-        If bld = 0 And itc = 0 Then g.DrawString(mjstr, font1, color1, rctF, sf)
-        If bld = 1 And itc = 0 Then g.DrawString(mjstr, font2, color1, rctF, sf)
-        If bld = 0 And itc = 1 Then g.DrawString(mjstr, font3, color1, rctF, sf)
-        If bld = 1 And itc = 1 Then g.DrawString(mjstr, font4, color1, rctF, sf)
+        If bld = 0 And itc = 0 Then g.DrawString(mjstr, font1, brush1, rctF, sf)
+        If bld = 1 And itc = 0 Then g.DrawString(mjstr, font2, brush1, rctF, sf)
+        If bld = 0 And itc = 1 Then g.DrawString(mjstr, font3, brush1, rctF, sf)
+        If bld = 1 And itc = 1 Then g.DrawString(mjstr, font4, brush1, rctF, sf)
 
         sf.Dispose()
         font1.Dispose()
